@@ -141,7 +141,7 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        ' Items are appended and never cleared, so each click adds the driver names again.
+        lbDrivers.Items.Clear()
         Version0()
         Version1()
         Version2()

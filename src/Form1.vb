@@ -114,6 +114,7 @@ Public Class Form1
         Dim a As Integer
         Dim subpnt As Microsoft.Win32.RegistryKey
         Dim pvalue As Object
+        Dim used As New ArrayList
 
         subkey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers")
         Dim allkeys() As String = subkey.GetSubKeyNames
@@ -122,20 +123,22 @@ Public Class Form1
                 ' OpenSubKey opens read-only and returns Nothing if the key is missing.
                 subpnt = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers\" + allkeys(a))
                 pvalue = (subpnt.GetValue("Printer Driver"))
-                ' Each printer is compared against every checked driver, so the else branch runs
-                ' once per printer for every checked driver it does not use.
                 For Each CDriver In lbDrivers.CheckedItems
                     If CDriver = pvalue Then
+                        used.Add(CDriver)
                         txtLog.AppendText(allkeys(a) + " uses " & CDriver & vbCrLf)
                         ' With computer PC1 and printer key Lab this appends
                         ' "\\PC1\Lab,\\PC1\Lab".
                         txtCombined.AppendText("\\" + envstrOS + "\" + allkeys(a) + "," + "\\" + envstrOS + "\" + allkeys(a) + vbCrLf)
-                    Else
-                        txtLog.AppendText("Driver " & CDriver & " is not in use by any printer object" & vbCrLf)
                     End If
                 Next
             Next
         End If
+        For Each CDriver In lbDrivers.CheckedItems
+            If Not used.Contains(CDriver) Then
+                txtLog.AppendText("Driver " & CDriver & " is not in use by any printer object" & vbCrLf)
+            End If
+        Next
     End Sub
 
 

@@ -33,10 +33,12 @@ Public Class Form1
         Dim subkey As Microsoft.Win32.RegistryKey
         Dim driverVersion As String
         Dim a As Integer
-        ' CreateSubKey opens the key for writing and creates it if missing. It needs write rights
-        ' to HKLM, and a missing key simply gives no entries.
-        subkey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-0")
+        ' OpenSubKey opens the key read-only, so no write rights to HKLM are needed, and returns
+        ' Nothing for a missing key, which simply gives no entries.
+        subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-0")
+        If subkey Is Nothing Then Exit Sub
         Dim allkeys() As String = subkey.GetSubKeyNames
+        subkey.Close()
         If allkeys.Length > 0 Then
             For a = 0 To allkeys.Length - 1
                 driverVersion = allkeys(a)
@@ -52,8 +54,10 @@ Public Class Form1
         Dim subkey As Microsoft.Win32.RegistryKey
         Dim driverVersion As String
         Dim a As Integer
-        subkey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-1")
+        subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-1")
+        If subkey Is Nothing Then Exit Sub
         Dim allkeys() As String = subkey.GetSubKeyNames
+        subkey.Close()
         If allkeys.Length > 0 Then
             For a = 0 To allkeys.Length - 1
                 driverVersion = allkeys(a)
@@ -65,8 +69,10 @@ Public Class Form1
         Dim subkey As Microsoft.Win32.RegistryKey
         Dim driverVersion As String
         Dim a As Integer
-        subkey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-2")
+        subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-2")
+        If subkey Is Nothing Then Exit Sub
         Dim allkeys() As String = subkey.GetSubKeyNames
+        subkey.Close()
         If allkeys.Length > 0 Then
             For a = 0 To allkeys.Length - 1
                 driverVersion = allkeys(a)
@@ -78,8 +84,10 @@ Public Class Form1
         Dim subkey As Microsoft.Win32.RegistryKey
         Dim driverVersion As String
         Dim a As Integer
-        subkey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-3")
+        subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Environments\Windows NT x86\Drivers\Version-3")
+        If subkey Is Nothing Then Exit Sub
         Dim allkeys() As String = subkey.GetSubKeyNames
+        subkey.Close()
         If allkeys.Length > 0 Then
             For a = 0 To allkeys.Length - 1
                 driverVersion = allkeys(a)
@@ -93,8 +101,10 @@ Public Class Form1
         Dim printers As Microsoft.Win32.RegistryKey
         Dim printer As String
         Dim b As Integer
-        printers = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers")
+        printers = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers")
+        If printers Is Nothing Then Exit Sub
         Dim pallkeys() As String = printers.GetSubKeyNames
+        printers.Close()
         If pallkeys.Length > 0 Then
             For b = 0 To pallkeys.Length - 1
                 printer = pallkeys(b)
@@ -116,13 +126,15 @@ Public Class Form1
         Dim pvalue As Object
         Dim used As New ArrayList
 
-        subkey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers")
-        Dim allkeys() As String = subkey.GetSubKeyNames
+        subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers")
+        Dim allkeys() As String = If(subkey Is Nothing, New String() {}, subkey.GetSubKeyNames)
+        If subkey IsNot Nothing Then subkey.Close()
         If allkeys.Length > 0 Then
             For a = 0 To allkeys.Length - 1
                 ' OpenSubKey opens read-only and returns Nothing if the key is missing.
                 subpnt = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers\" + allkeys(a))
                 pvalue = (subpnt.GetValue("Printer Driver"))
+                subpnt.Close()
                 For Each CDriver In lbDrivers.CheckedItems
                     If CDriver = pvalue Then
                         used.Add(CDriver)

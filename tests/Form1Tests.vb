@@ -43,13 +43,15 @@ Public Class Form1Tests
         End Using
     End Sub
 
-    <Fact> Public Sub GenerateListShowsEachDriverOnceOnEveryClick()
+    <Fact> Public Sub GenerateListShowsEachDriverOnceOnEveryClickAndCreatesNoMissingKey()
         Using form As Form1 = Shown()
             CType(form.Controls("Button1"), Button).PerformClick()
             CType(form.Controls("Button1"), Button).PerformClick()
             Dim drivers As New List(Of String)(CType(form.Controls("lbDrivers"), CheckedListBox).Items.Cast(Of String))
             drivers.Sort()
             Assert.Equal(New String() {"Canon iR", "Generic Text Only", "HP LaserJet 4"}, drivers)
+            Assert.False(Directory.Exists(Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"),
+                "LocalMachine/system/currentcontrolset/control/print/environments/windows nt x86/drivers/version-0")))
         End Using
     End Sub
 

@@ -3,9 +3,11 @@
 ''' registry call, so every test shares the one made here.
 ''' </summary>
 Public Class Form1Tests
+    Private Shared ReadOnly print As String
+
     Shared Sub New()
         Dim root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Dim print As String = Path.Combine(root, "LocalMachine/system/currentcontrolset/control/print/")
+        print = Path.Combine(root, "LocalMachine/system/currentcontrolset/control/print/")
         Key(print & "environments/windows nt x86/drivers/version-1/HP LaserJet 4", Nothing)
         Key(print & "environments/windows nt x86/drivers/version-3/Canon iR", Nothing)
         Key(print & "environments/windows nt x86/drivers/version-3/Generic Text Only", Nothing)
@@ -50,8 +52,7 @@ Public Class Form1Tests
             Dim drivers As New List(Of String)(CType(form.Controls("lbDrivers"), CheckedListBox).Items.Cast(Of String))
             drivers.Sort()
             Assert.Equal(New String() {"Canon iR", "Generic Text Only", "HP LaserJet 4"}, drivers)
-            Assert.False(Directory.Exists(Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"),
-                "LocalMachine/system/currentcontrolset/control/print/environments/windows nt x86/drivers/version-0")))
+            Assert.False(Directory.Exists(print & "environments/windows nt x86/drivers/version-0"))
         End Using
     End Sub
 

@@ -26,7 +26,7 @@ Public Class Form1
     ''' Created late-bound through COM, so its calls are resolved only at run time.
     ''' </summary>
     Private Shell As Object = CreateObject("WScript.Shell")
-    Private envstrOS As String
+    Private computerName As String
 
     'Scan The registry for Drivers 
     Private Sub Version0()
@@ -115,7 +115,7 @@ Public Class Form1
     Private Sub GenerateFiles()
 
         'Set environment variable to print out to paste into the respective files for incorporation.
-        envstrOS = Shell.ExpandEnvironmentStrings("%COMPUTERNAME%")
+        computerName = Shell.ExpandEnvironmentStrings("%COMPUTERNAME%")
 
         'Set values for opening the specific sections of the registry
         Dim subkey As Microsoft.Win32.RegistryKey
@@ -141,7 +141,7 @@ Public Class Form1
                         txtLog.AppendText(allkeys(a) + " uses " & CDriver & vbCrLf)
                         ' With computer PC1 and printer key Lab this appends
                         ' "\\PC1\Lab,\\PC1\Lab".
-                        txtCombined.AppendText("\\" + envstrOS + "\" + allkeys(a) + "," + "\\" + envstrOS + "\" + allkeys(a) + vbCrLf)
+                        txtCombined.AppendText("\\" + computerName + "\" + allkeys(a) + "," + "\\" + computerName + "\" + allkeys(a) + vbCrLf)
                     End If
                 Next
             Next

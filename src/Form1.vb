@@ -119,7 +119,6 @@ Public Class Form1
 
         'Set values for opening the specific sections of the registry
         Dim subkey As Microsoft.Win32.RegistryKey
-        Dim value As Object
         Dim CDriver As Object
         Dim a As Integer
         Dim subpnt As Microsoft.Win32.RegistryKey
@@ -133,7 +132,7 @@ Public Class Form1
             For a = 0 To allkeys.Length - 1
                 ' OpenSubKey opens read-only and returns Nothing if the key is missing.
                 subpnt = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Print\Printers\" + allkeys(a))
-                pvalue = (subpnt.GetValue("Printer Driver"))
+                pvalue = subpnt.GetValue("Printer Driver")
                 subpnt.Close()
                 For Each CDriver In lbDrivers.CheckedItems
                     If CDriver = pvalue Then
